@@ -94,4 +94,15 @@ Public Class ChirpGeneratorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FrequencySliderRangeFollowsTheSamplingRate()
+        Using chirp As New ChirpGenerator()
+            chirp.SamplingFrequency = 44100
+            chirp.Frequency = 10000
+
+            Assert.Equal(10000, chirp.Frequency)
+            Assert.Equal(10000, Child(Of TrackBar)(chirp, "CtrlFrequency").Value)
+        End Using
+    End Sub
+
 End Class

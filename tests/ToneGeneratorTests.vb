@@ -85,4 +85,17 @@ Public Class ToneGeneratorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FrequencySliderRangeFollowsTheSamplingRate()
+        Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
+        Using tone As New ToneGenerator()
+            tone.SamplingFrequency = 44100
+            tone.Frequency = 10000
+
+            Assert.Equal(10000, Child(Of TrackBar)(tone, "CtrlFrequency").Value)
+            Assert.Equal("10.0 kHz", Child(Of Label)(tone, "lblFrequency").Text)
+            Assert.Equal(441, tone.NumCalculatedSamples)
+        End Using
+    End Sub
+
 End Class

@@ -35,6 +35,7 @@ Public Class ToneGenerator
             ' Values outside 8000 to 96000 are silently ignored.
             If (value >= 8000) AndAlso (value <= 96000) Then
                 mSampligFrequency = value
+                CtrlFrequency.Maximum = value \ 2
             End If
         End Set
     End Property

@@ -21,6 +21,7 @@ Partial Public Class ChirpGenerator
         Set(ByVal Value As Integer)
             If Value >= 8000 And Value <= 96000 Then
                 Me.mSamplingFrequency = Value
+                Me.CtrlFrequency.Maximum = Value \ 2
             End If
         End Set
     End Property
