@@ -38,8 +38,8 @@ Public Class ChirpGeneratorTests
             Assert.Equal(10, chirp.ChirpPeriod)
 
             ' 10 ms at 8000 Hz: the burst starts over after 80 samples.
-            Dim burst As Short() = Packet(chirp, 81)
-            Assert.Equal(burst(0), burst(80))
+            Dim burst As Short() = Packet(chirp, 82)
+            Assert.Equal(burst(1), burst(81))
             Assert.InRange(CInt(burst.Max()), 1500, 1638)
         End Using
     End Sub
