@@ -11,8 +11,8 @@ Public Class ChirpGeneratorTests
             chirp.ChirpPeriod = 10
 
             Assert.Equal(10, chirp.ChirpPeriod)
-            ' Sample 1 is a crest of the 4000 Hz wave at -30 dB, barely decayed yet.
-            Assert.InRange(Packet(chirp, 2)(1), 1630S, 1638S)
+            ' Sample 1 is a crest of the 4000 Hz wave at -30 dB (peak 1036), barely decayed yet.
+            Assert.InRange(Packet(chirp, 2)(1), 1030S, 1036S)
             Assert.Equal(4000, Child(Of TrackBar)(chirp, "CtrlFrequency").Value)
             Assert.Equal("4.0 kHz", Child(Of Label)(chirp, "lblFrequency").Text)
             Assert.Equal(-30, Child(Of TrackBar)(chirp, "CtrlPower").Value)
@@ -40,7 +40,7 @@ Public Class ChirpGeneratorTests
             ' 10 ms at 8000 Hz: the burst starts over after 80 samples.
             Dim burst As Short() = Packet(chirp, 82)
             Assert.Equal(burst(1), burst(81))
-            Assert.InRange(CInt(burst.Max()), 1500, 1638)
+            Assert.InRange(CInt(burst.Max()), 950, 1036)
         End Using
     End Sub
 
@@ -59,8 +59,8 @@ Public Class ChirpGeneratorTests
     <Fact>
     Public Sub EnvelopeFallsToTenPercentAtDecayTime()
         Using chirp As New ChirpGenerator()
+            ' The decay starts at the slider's 10 ms.
             chirp.Frequency = 2000
-            chirp.T_Decay = 10
 
             ' At 2000 Hz every 4th sample is a crest; sample 81 lies 10 ms after sample 1.
             Dim samples As Short() = Packet(chirp, 82)
@@ -102,6 +102,10 @@ Public Class ChirpGeneratorTests
 
             Assert.Equal(10000, chirp.Frequency)
             Assert.Equal(10000, Child(Of TrackBar)(chirp, "CtrlFrequency").Value)
+
+            ' A new rate recalculates the burst: at 40000 Hz the 10000 Hz wave crosses zero at sample 2.
+            chirp.SamplingFrequency = 40000
+            Assert.Equal(0S, Packet(chirp, 3)(2))
         End Using
     End Sub
 

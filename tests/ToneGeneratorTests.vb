@@ -9,8 +9,8 @@ Public Class ToneGeneratorTests
             tone.Power = -30
 
             Assert.Equal(4, tone.NumCalculatedSamples)
-            ' -30 dB gives a peak of about 1638.
-            Assert.Equal(New Short() {0, 1638, 0, -1638}, Packet(tone, 4))
+            ' -30 dB is an amplitude of 10 ^ (-30 / 20), a peak of about 1036.
+            Assert.Equal(New Short() {0, 1036, 0, -1036}, Packet(tone, 4))
             Assert.Equal(4000, Child(Of TrackBar)(tone, "CtrlFrequency").Value)
             Assert.Equal("4.0 kHz", Child(Of Label)(tone, "lblFrequency").Text)
             Assert.Equal(-30, Child(Of TrackBar)(tone, "CtrlPower").Value)
@@ -28,7 +28,7 @@ Public Class ToneGeneratorTests
 
             MoveSlider(tone, "CtrlPower", -30)
             Assert.Equal(-30, tone.Power)
-            Assert.Equal(1638, Packet(tone, 20).Max())
+            Assert.Equal(1036, Packet(tone, 20).Max())
         End Using
     End Sub
 
@@ -95,6 +95,10 @@ Public Class ToneGeneratorTests
             Assert.Equal(10000, Child(Of TrackBar)(tone, "CtrlFrequency").Value)
             Assert.Equal("10.0 kHz", Child(Of Label)(tone, "lblFrequency").Text)
             Assert.Equal(441, tone.NumCalculatedSamples)
+
+            ' The next packet is calculated for the new rate: 40000 / gcd(40000, 10000) = 4 samples.
+            tone.SamplingFrequency = 40000
+            Assert.Equal(New Short() {0, 32767, 0, -32767}, Packet(tone, 4))
         End Using
     End Sub
 

@@ -36,6 +36,7 @@ Public Class ToneGenerator
             If (value >= 8000) AndAlso (value <= 96000) Then
                 mSampligFrequency = value
                 CtrlFrequency.Maximum = value \ 2
+                mSignalIsCalculated = False
             End If
         End Set
     End Property
@@ -126,8 +127,8 @@ Public Class ToneGenerator
 
         'Calculates the tone
         Wc = 2 * 3.141592659 * mFrequency
-        ' This gives 1 at 0 dB, so the peak is 32767. At -30 it gives 0.05, a peak of 1638.
-        Ampt = 20 ^ (mPower / 30)
+        ' This gives 1 at 0 dB, so the peak is 32767. At -20 it gives 0.1, a peak of 3276.
+        Ampt = 10 ^ (mPower / 20)
         PwrFactor = CInt(Int(Int16.MaxValue * Ampt))
 
         For Index = 0 To FChypSam - 1

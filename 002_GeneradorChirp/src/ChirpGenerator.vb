@@ -13,7 +13,7 @@ Partial Public Class ChirpGenerator
     Private mFrequency As Integer = 1000
     Private mPower As Double = 0
     Private mSignalIsGenerated As Boolean = False
-    Private mDecayTime As Integer
+    Private mDecayTime As Integer = 10
     <System.ComponentModel.Category("Signal"), System.ComponentModel.DefaultValue(GetType(Integer), "8000"), System.ComponentModel.Description("Sampling frequency of the desired signal")> Public Property SamplingFrequency() As Integer
         Get
             Return Me.mSamplingFrequency
@@ -22,6 +22,7 @@ Partial Public Class ChirpGenerator
             If Value >= 8000 And Value <= 96000 Then
                 Me.mSamplingFrequency = Value
                 Me.CtrlFrequency.Maximum = Value \ 2
+                Me.mSignalIsGenerated = False
             End If
         End Set
     End Property
@@ -54,7 +55,7 @@ Partial Public Class ChirpGenerator
     End Property
     <System.ComponentModel.Category("Signal"), System.ComponentModel.DefaultValue(GetType(Integer), "10"), System.ComponentModel.Description("Time the signal takes to fall to the 10% of amplitude (in ms)")> Public Property T_Decay() As Double
         Get
-            ' mDecayTime starts at 0, so this clamp keeps the decay divisor non-zero.
+            ' This clamp keeps the decay divisor non-zero.
             If Me.mDecayTime < 1 Then Me.mDecayTime = 1
             Return Me.mDecayTime
         End Get
@@ -95,9 +96,9 @@ Partial Public Class ChirpGenerator
         ' Angular frequency 2πf, which pairs with recTime in seconds.
         phi = 6.283185318 * mFrequency
 
-        ' Power 0 gives amplitude 1 (full scale, 32767), and -30 gives 1/20, so samp is about
-        ' 1638.
-        amplitude = 20 ^ (mPower / 30)
+        ' Power 0 gives amplitude 1 (full scale, 32767), and -20 gives 1/10, so samp is about
+        ' 3276.
+        amplitude = 10 ^ (mPower / 20)
 
         samp = CInt(Int(32767 * amplitude))
         For i = 0 To mPeriodSamples - 1
