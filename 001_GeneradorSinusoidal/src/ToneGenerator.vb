@@ -7,7 +7,7 @@ Public Class ToneGenerator
     Private mBufSize As Integer
 
     'Properties
-    Private mSampligFrequency As Integer = 8000
+    Private mSamplingFrequency As Integer = 8000
     Private mFrequency As Integer = 1000
     Private mPower As Double = 0
     Private mSignalIsCalculated As Boolean = False
@@ -28,13 +28,13 @@ Public Class ToneGenerator
     <DefaultValue(GetType(Int32), "8000")> _
     Public Property SamplingFrequency() As Integer
         Get
-            Return mSampligFrequency
+            Return mSamplingFrequency
         End Get
 
         Set(ByVal value As Integer)
             ' Values outside 8000 to 96000 are silently ignored.
             If (value >= 8000) AndAlso (value <= 96000) Then
-                mSampligFrequency = value
+                mSamplingFrequency = value
                 CtrlFrequency.Maximum = value \ 2
                 mSignalIsCalculated = False
             End If
@@ -54,7 +54,7 @@ Public Class ToneGenerator
             If (value >= 100) Then
                 ' The tone may not exceed half the sampling rate. Rejected values are silently
                 ' ignored.
-                If (value <= mSampligFrequency / 2) Then
+                If (value <= mSamplingFrequency / 2) Then
                     mFrequency = value
                     CtrlFrequency.Value = value
                     lblFrequency.Text = Format(mFrequency / 1000, "0.0 kHz")
@@ -113,11 +113,11 @@ Public Class ToneGenerator
         Dim Wc As Double
 
         'Calculates the faqctor
-        Divisor = MCD(mSampligFrequency, mFrequency)
+        Divisor = MCD(mSamplingFrequency, mFrequency)
 
         'Compresses the maximum
         FChyp = CInt(mFrequency / Divisor)
-        FChypSam = CInt(mSampligFrequency / Divisor)
+        FChypSam = CInt(mSamplingFrequency / Divisor)
 
         ' The buffer holds exactly one repeating stretch of the tone, so looping it joins without
         ' a jump. At 8000 Hz and 300 Hz the divisor is 100, giving 80 samples that span 3 full
@@ -132,7 +132,7 @@ Public Class ToneGenerator
         PwrFactor = CInt(Int(Int16.MaxValue * Ampt))
 
         For Index = 0 To FChypSam - 1
-            TimeSam = Index * (1 / mSampligFrequency)
+            TimeSam = Index * (1 / mSamplingFrequency)
             mInternalBuffer(Index) = CShort(PwrFactor * Math.Sin(Wc * TimeSam))
         Next Index
 
