@@ -105,8 +105,7 @@ Public Class ToneGenerator
         Dim Ampt As Double
         Dim PwrFactor As Integer
 
-        Dim FChyp As Integer
-        Dim FChypSam As Integer
+        Dim PeriodSamples As Integer
         Dim Index As Integer
 
         Dim TimeSam As Double
@@ -116,14 +115,13 @@ Public Class ToneGenerator
         Divisor = MCD(mSamplingFrequency, mFrequency)
 
         'Compresses the maximum
-        FChyp = CInt(mFrequency / Divisor)
-        FChypSam = CInt(mSamplingFrequency / Divisor)
+        PeriodSamples = CInt(mSamplingFrequency / Divisor)
 
         ' The buffer holds exactly one repeating stretch of the tone, so looping it joins without
         ' a jump. At 8000 Hz and 300 Hz the divisor is 100, giving 80 samples that span 3 full
         ' cycles.
-        ReDim mInternalBuffer(0 To FChypSam - 1)
-        mBufSize = FChypSam
+        ReDim mInternalBuffer(0 To PeriodSamples - 1)
+        mBufSize = PeriodSamples
 
         'Calculates the tone
         Wc = 2 * 3.141592659 * mFrequency
@@ -131,7 +129,7 @@ Public Class ToneGenerator
         Ampt = 10 ^ (mPower / 20)
         PwrFactor = CInt(Int(Int16.MaxValue * Ampt))
 
-        For Index = 0 To FChypSam - 1
+        For Index = 0 To PeriodSamples - 1
             TimeSam = Index * (1 / mSamplingFrequency)
             mInternalBuffer(Index) = CShort(PwrFactor * Math.Sin(Wc * TimeSam))
         Next Index
