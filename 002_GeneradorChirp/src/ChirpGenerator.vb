@@ -100,7 +100,7 @@ Partial Public Class ChirpGenerator
         ' 3276.
         amplitude = 10 ^ (mPower / 20)
 
-        samp = CInt(Int(32767 * amplitude))
+        samp = CInt(Int(Short.MaxValue * amplitude))
         For i = 0 To mPeriodSamples - 1
             recTime = i * (1 / Me.mSamplingFrequency)
 
