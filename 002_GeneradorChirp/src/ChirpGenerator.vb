@@ -87,14 +87,14 @@ Partial Public Class ChirpGenerator
         Dim i As Integer
         Dim recTime As Double
 
-        Dim phi, amplitude As Double
+        Dim omega, amplitude As Double
         Dim samp As Integer
 
         ' The buffer holds exactly one chirp period and is rebuilt on every setting change.
         ReDim mInternalBuffer(mPeriodSamples - 1)
         mBufSize = mPeriodSamples
         ' Angular frequency 2πf, which pairs with recTime in seconds.
-        phi = 6.283185318 * mFrequency
+        omega = 6.283185318 * mFrequency
 
         ' Power 0 gives amplitude 1 (full scale, 32767), and -20 gives 1/10, so samp is about
         ' 3276.
@@ -108,7 +108,7 @@ Partial Public Class ChirpGenerator
                 ' The decay term equals exp(-2.302·t/T) with t in ms, and 2.302 ≈ ln 10, so the
                 ' envelope reaches 10% at t = T_Decay. For example, with 10 ms at 8000 Hz, sample
                 ' 80 (0.01 s) is scaled by about 0.1.
-                mInternalBuffer(i) = CShort(samp * Math.Sin(phi * recTime) * Math.Exp(-recTime / (T_Decay / 2302)))
+                mInternalBuffer(i) = CShort(samp * Math.Sin(omega * recTime) * Math.Exp(-recTime / (T_Decay / 2302)))
             Catch e As Exception
                 MsgBox("Chirp signal generation error", MsgBoxStyle.Critical)
             End Try
